@@ -768,7 +768,7 @@ Public Class FrmMain
                     Words = CreateWord.CreateTweet(XMLTry.Temp, wordFiles)
                 End If
 
-                If Not String.IsNullOrEmpty(TeaStr) Then
+                If TeaStr.StartsWith("http") Then
                     ' Replace changes every occurrence of the long URL in the built text, not only
                     ' the templated one.
                     Words = Words.Replace(wordFiles("URL"), TeaStr)
@@ -915,6 +915,7 @@ Public Class FrmMain
         Dim xmlGet As XMLData_str = XMLData.XMLRead_Spe(settingName)
         GUID = xmlGet.GUID
         xmlGet = Nothing
+        LastGUIDSave()
 
         Me.TextBox1.Text() = Create_Word()
 
