@@ -915,7 +915,6 @@ Public Class FrmMain
         Dim xmlGet As XMLData_str = XMLData.XMLRead_Spe(settingName)
         GUID = xmlGet.GUID
         xmlGet = Nothing
-        LastGUIDSave()
 
         Me.TextBox1.Text() = Create_Word()
 
@@ -1111,6 +1110,10 @@ Public Class FrmMain
 
     Private Sub FrmMain_ResizeEnd(sender As Object, e As EventArgs) Handles Me.ResizeEnd
         Call WndSave_SizePosi()
+    End Sub
+
+    Private Sub FrmMain_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        LastGUIDSave()
     End Sub
 
     ''' <summary>
