@@ -9,12 +9,14 @@ Imports System.Threading
 Friend Module Ui
     Friend Messages As New List(Of String) 'texts of the message boxes shown
     Friend Reply As String 'button clicked in a message box; the first button when absent
-    Friend OnDialog As Action(Of Form) 'called on each tick while another modal dialog is open
+    Friend OnDialog As Action(Of Form) 'called once for each other modal dialog that opens
+    Private Handled As New HashSet(Of Form)
 
     Friend Sub Run(ByVal Test As Action)
         Messages.Clear()
         Reply = "Yes"
         OnDialog = Nothing
+        Handled.Clear()
         Dim Failure As Exception = Nothing
         Dim Worker As New Thread(Sub()
                                      Dim Ticker As New System.Windows.Forms.Timer With {.Interval = 100}
@@ -48,8 +50,8 @@ Friend Module Ui
             End If
         Next
         For Each Open As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If Open.Modal AndAlso OnDialog IsNot Nothing Then
-                OnDialog(Open)
+            If Open.Modal AndAlso OnDialog IsNot Nothing AndAlso Handled.Add(Open) Then
+                Open.BeginInvoke(OnDialog, Open) 'after this tick, so that its message boxes are answered too
                 Return
             End If
         Next
