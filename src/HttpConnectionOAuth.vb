@@ -7,7 +7,6 @@ Imports System.Web
 ''' </summary>
 Public Class HttpConnectionOAuth
     Inherits HttpConnection
-    Implements IHttpConnection
 
     Private ConsumerKey As String
     Private ConsumerSecret As String
