@@ -16,12 +16,15 @@ Public Module XMLData
     Public Function GetDirPath() As String
         Return DirPath
     End Function
-    Public Function XMLRead_All() As XMLData_str() '全設定の読み取り（ファイルがなければNothing）
-        Dim FilePath As String = Path.Combine(DirPath, DataFile)
+    Private Function ReadFile(Of T)(ByVal FileName As String) As T 'フォルダのXMLファイルの読み取り（ファイルがなければNothing）
+        Dim FilePath As String = Path.Combine(DirPath, FileName)
         If Not File.Exists(FilePath) Then Return Nothing
         Using Reader As New StreamReader(FilePath, Encoding.UTF8)
-            Return DirectCast(New XmlSerializer(GetType(XMLData_str())).Deserialize(Reader), XMLData_str())
+            Return DirectCast(New XmlSerializer(GetType(T)).Deserialize(Reader), T)
         End Using
+    End Function
+    Public Function XMLRead_All() As XMLData_str() '全設定の読み取り（ファイルがなければNothing）
+        Return ReadFile(Of XMLData_str())(DataFile)
     End Function
     Public Function XMLWrite(ByVal Items As XMLData_str()) As Boolean '全設定の書き込み
         Try
@@ -86,10 +89,6 @@ Public Module XMLData
         Return XMLWrite(Items)
     End Function
     Public Function XMLConsRead() As TwiSettings 'コンシューマーキー等の読み取り（ファイルがなければNothing）
-        Dim FilePath As String = Path.Combine(DirPath, ConsFile)
-        If Not File.Exists(FilePath) Then Return Nothing
-        Using Reader As New StreamReader(FilePath, Encoding.UTF8)
-            Return DirectCast(New XmlSerializer(GetType(TwiSettings)).Deserialize(Reader), TwiSettings)
-        End Using
+        Return ReadFile(Of TwiSettings)(ConsFile)
     End Function
 End Module
