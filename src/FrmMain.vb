@@ -157,7 +157,7 @@ Public Class FrmMain
                 TSCmbSet.Text = XMLData.XMLRead_Item(GUID)
             ElseIf SAMSflg = 1 Then
                 Dim settings As String() = XMLData.XMLRead_Items()
-                If settings Is Nothing Then
+                If settings Is Nothing OrElse settings.Length < 1 Then
 
                     NewNameSetting()
 

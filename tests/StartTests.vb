@@ -13,12 +13,18 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub Mode1ShowsTheFileMenuAndKeepsTheSettingToItsUser()
+    Public Sub Mode1ShowsTheFileMenuAndKeepsTheSettingToItsUserEvenWhenTheListIsEmpty()
         Ui.Run(Sub()
                    Dim Main As FrmMain = Ui.Start(1)
                    Assert.True(Main.TSDdbMenu.Visible)
                    Assert.False(Main.TSCmbSet.Visible)
                    Assert.Equal(0, Setting(Main).RightFlg)
+               End Sub)
+        Ui.Run(Sub()
+                   XMLData.XMLWrite(New XMLData_str() {}) 'every setting deleted
+                   Dim Main As FrmMain = Ui.Start(1, Fresh:=False)
+                   Assert.Equal({"新しい設定"}, XMLData.XMLRead_Items())
+                   Assert.Equal("新しい設定", Setting(Main).SettingName)
                End Sub)
     End Sub
 
