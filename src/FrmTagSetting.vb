@@ -25,6 +25,10 @@ Public Class frmTagSetting
     'ハッシュタグを設定する
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
 
+        If XMLData.XMLReadGUID_Spe(FrmMain.GetValue_guid) Is Nothing Then '設定が読めなければ保存しない
+            MsgBox("保存できませんでした", MsgBoxStyle.Exclamation, "＠dream")
+            Exit Sub
+        End If
         ' Tag2 may be set only when Tag1 is set.
         If String.IsNullOrEmpty(TextTag1.Text) And (Not String.IsNullOrEmpty(TextTag2.Text)) Then
             MsgBox("タグ1を設定せずにタグ2を設定できません", MsgBoxStyle.Exclamation, "＠dream")

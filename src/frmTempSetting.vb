@@ -15,6 +15,10 @@ Public Class frmTempSetting
     'テンプレートを保存する
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Dim TmpData As XMLData_str = XMLData.XMLReadGUID_Spe(FrmMain.GetValue_guid)
+        If TmpData Is Nothing Then '設定が読めなければ保存しない
+            MsgBox("保存できませんでした", MsgBoxStyle.Exclamation, "＠dream")
+            Exit Sub
+        End If
         TmpData.Temp = TextTemp.Text
         If XMLData.XMLDataCreate(TmpData.GUID, TmpData) Then
             MsgBox("保存しました", MsgBoxStyle.Information, "＠dream")

@@ -18,6 +18,10 @@ Public Class frmUrlSetting
     'URL自動短縮を保存する（なしは空）
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Dim TmpData As XMLData_str = XMLData.XMLReadGUID_Spe(FrmMain.GetValue_guid)
+        If TmpData Is Nothing Then '設定が読めなければ保存しない
+            MsgBox("保存できませんでした", MsgBoxStyle.Exclamation, "＠dream")
+            Exit Sub
+        End If
         TmpData.UrlFlg = If(CmbUrl.Text = NoneStr, "", CmbUrl.Text)
         If XMLData.XMLDataCreate(TmpData.GUID, TmpData) Then
             MsgBox("保存しました", MsgBoxStyle.Information, "＠dream")

@@ -50,7 +50,7 @@ Public Class TextTests
     End Sub
 
     <Fact>
-    Public Sub TagDialogRefusesTag2AloneAndTwinTagsAndDropsMarks()
+    Public Sub TagDialogRefusesTag2AloneTwinTagsAndAMissingSettingAndDropsMarks()
         Ui.Run(Sub()
                    Dim Main As FrmMain = Ui.Start(1)
                    Dim Tags As New frmTagSetting
@@ -64,6 +64,10 @@ Public Class TextTests
                    Tags.Button1.PerformClick()
                    Assert.Equal({"タグ1を設定せずにタグ2を設定できません", "タグ1とタグ2が同じです。別々のタグを設定するかタグ1のみを設定してください"}, Ui.Messages)
                    Assert.Null(Ui.Setting(Main).Tag2)
+                   File.Delete(Path.Combine(XMLData.GetDirPath, "TwiData.xml")) 'the setting is gone
+                   Tags.TextTag2.Text = ""
+                   Tags.Button1.PerformClick()
+                   Assert.Equal("保存できませんでした", Ui.Messages.Last())
                End Sub)
     End Sub
 End Class
