@@ -46,11 +46,14 @@ Public Class SettingsTests
                    Editor.btnDown.PerformClick()
                    Assert.Equal({"新しい設定", "新しい設定(1)", "コピー ～ 新しい設定"}, XMLData.XMLRead_Items())
                    Editor.lstItems.SelectedItem = "新しい設定(1)"
+                   Assert.Equal("全ユーザ", Editor.CmbRight.Text)
+                   Editor.CmbRight.Text = "自分のみ"
                    Editor.txtSettingName.Text = "物件A"
                    Editor.btnChange.PerformClick()
                    Editor.lstItems.SelectedItem = "新しい設定"
                    Editor.btnDelete.PerformClick()
                    Assert.Equal({"物件A", "コピー ～ 新しい設定"}, XMLData.XMLRead_Items())
+                   Assert.Equal(0, XMLData.XMLRead_Spe("物件A").RightFlg)
                    Assert.Equal({"物件A", "コピー ～ 新しい設定"}, Editor.lstItems.Items.Cast(Of String)())
                    Assert.Equal({"保存しました", "保存しました", "新しい設定を削除します。よろしいですか？"}, Ui.Messages)
                End Sub)
