@@ -451,7 +451,7 @@ Public Class FrmMain
 
                 If Not String.IsNullOrEmpty(changeUrlString) Then
                     Dim undoEntry As New UrlUndo
-                    TextBox1.Select(TextBox1.Text.IndexOf(selectText, StringComparison.Ordinal), selectText.Length)
+                    TextBox1.Select(TextBox1.SelectionStart, selectText.Length)
                     TextBox1.SelectedText = changeUrlString
                     undoEntry.Before = selectText
                     undoEntry.After = changeUrlString
@@ -932,6 +932,7 @@ Public Class FrmMain
                 Dim twiSettingsXml As TwiSettings = XMLData.XMLConsRead
                 If twiSettingsXml Is Nothing Then
                     Me.Close()
+                    Exit Sub
                 End If
                 ' The form closes only when both consumer values are Nothing; one missing value
                 ' still reaches Initialize.
@@ -950,6 +951,7 @@ Public Class FrmMain
                 Dim twiSettingsXml As TwiSettings = XMLData.XMLConsRead
                 If twiSettingsXml Is Nothing Then
                     Me.Close()
+                    Exit Sub
                 End If
                 If twiSettingsXml.ConsumerKey Is Nothing And twiSettingsXml.ConsumerSecretKey Is Nothing Then
                     Me.Close()

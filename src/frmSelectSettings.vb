@@ -343,7 +343,7 @@ Public Class frmSelectSettings
         ' afterwards, so the main window's selection is unchanged.
         Dim XD_S As XMLData_str = XMLRead_Spe(readSettingName)
         Dim stockGUID As String = frmMain.GetValue_guid()
-        frmMain.SetValue_guid(XD_S.GUID)
+        frmMain.SetValue_guid(XD_S?.GUID)
         If Not XD_S Is Nothing Then
             If Not String.IsNullOrEmpty(XD_S.AccessToken) And Not String.IsNullOrEmpty(XD_S.AccessTokenSecret) Then
                 If MsgBox("認証設定が済んでいますが、新しく認証設定を行いますか？", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "＠dream") = Microsoft.VisualBasic.MsgBoxResult.Yes Then
@@ -358,7 +358,7 @@ Public Class frmSelectSettings
         frmMain.SetValue_guid(stockGUID)
         ' The profile is read again so the label shows whatever authentication stored.
         XD_S = XMLRead_Spe(readSettingName)
-        If Not String.IsNullOrEmpty(XD_S.AccessToken) And Not String.IsNullOrEmpty(XD_S.AccessTokenSecret) Then
+        If XD_S IsNot Nothing AndAlso Not String.IsNullOrEmpty(XD_S.AccessToken) And Not String.IsNullOrEmpty(XD_S.AccessTokenSecret) Then
             lblNinsho.Text = "認証設定あり"
             lblNinsho.ForeColor = System.Drawing.Color.LimeGreen
 
