@@ -45,7 +45,7 @@ Public Class FrmMain
     ''' </summary>
     Private Shared SAMSflg As Integer = 1
 
-    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmMain_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
             ' This is added on every load of the form, so a reloaded form registers the handler
             ' again.
@@ -310,7 +310,7 @@ Public Class FrmMain
     ''' <summary>
     ''' This opens the site in the default browser; nothing is posted from this handler.
     ''' </summary>
-    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles btnPost.Click
+    Private Sub BtnPost_Click(sender As Object, e As EventArgs) Handles btnPost.Click
 
         System.Diagnostics.Process.Start("https://twitter.com/")
 
@@ -412,7 +412,7 @@ Public Class FrmMain
 
     'URL短縮ボタン
     Private Sub Url_btn_Click(sender As Object, e As EventArgs) Handles url_btn.Click
-        ' These strings must match the three items added to Combo1 in Form1_Load; anything else
+        ' These strings must match the three items added to Combo1 in FrmMain_Load; anything else
         ' does nothing.
         If Combo1.Text = "bit.ly" Then
             UrlConvert(UrlConverter.Bitly)
@@ -611,7 +611,7 @@ Public Class FrmMain
     End Sub
 
     ''' <summary>
-    ''' The handler is registered in Form1_Load. Any unhandled UI-thread exception ends in closing
+    ''' The handler is registered in FrmMain_Load. Any unhandled UI-thread exception ends in closing
     ''' the main form.
     ''' </summary>
     Public Shared Sub Application_ThreadException(

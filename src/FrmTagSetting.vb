@@ -7,7 +7,7 @@ Public Class frmTagSetting
     ''' Loads the stored tags for the account given by FrmMain.GetValue_guid; with no stored data
     ''' both boxes stay empty.
     ''' </summary>
-    Private Sub Form2_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmTagSetting_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         TextTag1.ImeMode = Windows.Forms.ImeMode.Off
         TextTag2.ImeMode = Windows.Forms.ImeMode.Off

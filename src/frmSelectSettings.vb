@@ -5,7 +5,7 @@ Public Class frmSelectSettings
     Private machineName As String = Environment.MachineName
     Private userName As String = Environment.UserName
 
-    Private Sub Form1_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmSelectSettings_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
         SetRight()
         ' Editing controls stay disabled until a profile is selected.
         Me.CmbRight.Enabled = False
