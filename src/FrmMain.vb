@@ -243,18 +243,18 @@ Public Class FrmMain
                 If String.IsNullOrEmpty(AuthenticationUrl) = False Then
 
                     System.Diagnostics.Process.Start(AuthenticationUrl)
-                    Dim pN As String = Nothing
+                    Dim pin As String = Nothing
                     Dim objlogset As frmLoginSetting = New frmLoginSetting
-                    Dim dsasd = objlogset.ShowDialog()
+                    Dim loginResult = objlogset.ShowDialog()
 
-                    If dsasd = DialogResult.OK Then
-                        pN = objlogset.GetValue()
+                    If loginResult = DialogResult.OK Then
+                        pin = objlogset.GetValue()
                         ' The PIN is trimmed because it is typed or pasted by hand. auth_flg
                         ' becomes True only when the exchange succeeds, and only then are the
                         ' tokens persisted.
                         auth_flg = Con.AuthenticatePinFlow("https://api.twitter.com/oauth/access_token",
                                                    String.Empty,
-                                                   Trim(pN))
+                                                   Trim(pin))
                         If auth_flg = True Then
                             Con.OAuthTokenWrite(GUID)
                         Else
@@ -404,8 +404,8 @@ Public Class FrmMain
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        Dim flx As MsgBoxResult = MsgBox("すべてクリアします。よろしいですか？", MsgBoxStyle.OkCancel + MsgBoxStyle.Question, "＠dream")
-        If flx = MsgBoxResult.Ok Then
+        Dim answer As MsgBoxResult = MsgBox("すべてクリアします。よろしいですか？", MsgBoxStyle.OkCancel + MsgBoxStyle.Question, "＠dream")
+        If answer = MsgBoxResult.Ok Then
             Me.TextBox1.Clear()
         End If
     End Sub
@@ -467,10 +467,10 @@ Public Class FrmMain
         Else
             ' The template URL is used only when DelimiterDelCom returns True.
             If CreateWord.DelimiterDelCom("") Then
-                Dim wordStr As System.Collections.Specialized.NameValueCollection = CreateWord.GetEachItem
+                Dim wordItems As System.Collections.Specialized.NameValueCollection = CreateWord.GetEachItem
 
-                If Not String.IsNullOrEmpty(wordStr("URL")) Then
-                    changeUrlString = ShortUrl.Make(Converter_Type, wordStr("URL"))
+                If Not String.IsNullOrEmpty(wordItems("URL")) Then
+                    changeUrlString = ShortUrl.Make(Converter_Type, wordItems("URL"))
 
                     If changeUrlString.Equals("Can't convert") Then
                         MsgBox("URL短縮できません", MsgBoxStyle.Exclamation, "＠dream")
@@ -484,10 +484,10 @@ Public Class FrmMain
 
                     Dim Text As String = TextBox1.Text
                     ' Every occurrence of the original URL is replaced, not just one.
-                    Text = Text.Replace(wordStr("URL"), changeUrlString)
+                    Text = Text.Replace(wordItems("URL"), changeUrlString)
 
                     TextBox1.Text = Text
-                    undoEntry.Before = wordStr("URL")
+                    undoEntry.Before = wordItems("URL")
                     undoEntry.After = changeUrlString
 
                     If urlUndoBuffer Is Nothing Then
@@ -534,11 +534,11 @@ Public Class FrmMain
 
         Me.TextBox1.Clear()
         If CreateWord.DelimiterDelCom(Command()) Then
-            Dim wordFiles As System.Collections.Specialized.NameValueCollection = CreateWord.GetEachItem
+            Dim wordItems As System.Collections.Specialized.NameValueCollection = CreateWord.GetEachItem
 
             Dim checkBlank As Boolean = False
-            For iCnt = 0 To wordFiles.Count - 1
-                If Not String.IsNullOrEmpty(wordFiles.Item(iCnt)) Then
+            For iCnt = 0 To wordItems.Count - 1
+                If Not String.IsNullOrEmpty(wordItems.Item(iCnt)) Then
                     checkBlank = True
                 End If
             Next
@@ -548,27 +548,27 @@ Public Class FrmMain
                     Dim XMLTry As XMLData_str = XMLData.XMLReadGUID_Spe(GUID)
                     Dim url_flg As String = XMLTry.UrlFlg
 
-                    Dim TeaStr As String
+                    Dim shortenedUrl As String
 
-                    If Not String.IsNullOrEmpty(url_flg) And Not String.IsNullOrEmpty(wordFiles("URL")) Then
+                    If Not String.IsNullOrEmpty(url_flg) And Not String.IsNullOrEmpty(wordItems("URL")) Then
                         If url_flg = "bit.ly" Then
-                            TeaStr = ShortUrl.Make(UrlConverter.Bitly, wordFiles("URL"))
+                            shortenedUrl = ShortUrl.Make(UrlConverter.Bitly, wordItems("URL"))
                             ' A result not starting with "http", such as the failure text, leaves
                             ' the original URL in place.
-                            If TeaStr.StartsWith("http") Then
-                                wordFiles("URL") = TeaStr
+                            If shortenedUrl.StartsWith("http") Then
+                                wordItems("URL") = shortenedUrl
                             End If
 
                         ElseIf url_flg = "j.mp" Then
-                            TeaStr = ShortUrl.Make(UrlConverter.Jmp, wordFiles("URL"))
-                            If TeaStr.StartsWith("http") Then
-                                wordFiles("URL") = TeaStr
+                            shortenedUrl = ShortUrl.Make(UrlConverter.Jmp, wordItems("URL"))
+                            If shortenedUrl.StartsWith("http") Then
+                                wordItems("URL") = shortenedUrl
                             End If
 
                         ElseIf url_flg = "is.gd" Then
-                            TeaStr = ShortUrl.Make(UrlConverter.Isgd, wordFiles("URL"))
-                            If TeaStr.StartsWith("http") Then
-                                wordFiles("URL") = TeaStr
+                            shortenedUrl = ShortUrl.Make(UrlConverter.Isgd, wordItems("URL"))
+                            If shortenedUrl.StartsWith("http") Then
+                                wordItems("URL") = shortenedUrl
                             End If
 
                         End If
@@ -727,15 +727,15 @@ Public Class FrmMain
 
         Dim XMLTry As XMLData_str = XMLData.XMLReadGUID_Spe(GUID)
 
-        Dim wordFiles As System.Collections.Specialized.NameValueCollection = New System.Collections.Specialized.NameValueCollection
+        Dim wordItems As System.Collections.Specialized.NameValueCollection = New System.Collections.Specialized.NameValueCollection
 
-        Dim TeaStr As String = ""
+        Dim shortenedUrl As String = ""
 
-        wordFiles = CreateWord.GetEachItem
+        wordItems = CreateWord.GetEachItem
 
         Dim checkBlank As Boolean = False
-        For iCnt = 0 To wordFiles.Count - 1
-            If Not String.IsNullOrEmpty(wordFiles.Item(iCnt)) Then
+        For iCnt = 0 To wordItems.Count - 1
+            If Not String.IsNullOrEmpty(wordItems.Item(iCnt)) Then
                 checkBlank = True
             End If
         Next
@@ -745,17 +745,17 @@ Public Class FrmMain
         Else
             Dim Words As String
             ' A collection without keys yields an empty post even when items were read.
-            If wordFiles.HasKeys Then
+            If wordItems.HasKeys Then
 
-                If Not String.IsNullOrEmpty(XMLTry.UrlFlg) And Not String.IsNullOrEmpty(wordFiles("URL")) Then
+                If Not String.IsNullOrEmpty(XMLTry.UrlFlg) And Not String.IsNullOrEmpty(wordItems("URL")) Then
                     If XMLTry.UrlFlg = "bit.ly" Then
-                        TeaStr = ShortUrl.Make(UrlConverter.Bitly, wordFiles("URL"))
+                        shortenedUrl = ShortUrl.Make(UrlConverter.Bitly, wordItems("URL"))
 
                     ElseIf XMLTry.UrlFlg = "j.mp" Then
-                        TeaStr = ShortUrl.Make(UrlConverter.Jmp, wordFiles("URL"))
+                        shortenedUrl = ShortUrl.Make(UrlConverter.Jmp, wordItems("URL"))
 
                     ElseIf XMLTry.UrlFlg = "is.gd" Then
-                        TeaStr = ShortUrl.Make(UrlConverter.Isgd, wordFiles("URL"))
+                        shortenedUrl = ShortUrl.Make(UrlConverter.Isgd, wordItems("URL"))
 
                     End If
                 End If
@@ -763,15 +763,15 @@ Public Class FrmMain
 
                 If Not String.IsNullOrEmpty(XMLTry.Temp) Then
 
-                    Words = CreateWord.CreateTweet(XMLTry.Temp, wordFiles)
+                    Words = CreateWord.CreateTweet(XMLTry.Temp, wordItems)
                 Else
-                    Words = CreateWord.CreateTweet(XMLTry.Temp, wordFiles)
+                    Words = CreateWord.CreateTweet(XMLTry.Temp, wordItems)
                 End If
 
-                If TeaStr.StartsWith("http") Then
+                If shortenedUrl.StartsWith("http") Then
                     ' Replace changes every occurrence of the long URL in the built text, not only
                     ' the templated one.
-                    Words = Words.Replace(wordFiles("URL"), TeaStr)
+                    Words = Words.Replace(wordItems("URL"), shortenedUrl)
                 End If
 
                 Words = TwiTag.TwiTagAdd(Words)
@@ -792,13 +792,13 @@ Public Class FrmMain
 
         Dim XMLTry As XMLData_str = XMLData.XMLReadGUID_Spe(GUID)
 
-        Dim wordFiles As System.Collections.Specialized.NameValueCollection
+        Dim wordItems As System.Collections.Specialized.NameValueCollection
 
 
-        wordFiles = CreateWord.GetEachItem
+        wordItems = CreateWord.GetEachItem
         Dim checkBlank As Boolean = False
-        For iCnt = 0 To wordFiles.Count - 1
-            If Not String.IsNullOrEmpty(wordFiles.Item(iCnt)) Then
+        For iCnt = 0 To wordItems.Count - 1
+            If Not String.IsNullOrEmpty(wordItems.Item(iCnt)) Then
                 checkBlank = True
             End If
         Next
@@ -810,32 +810,32 @@ Public Class FrmMain
 
 
         Dim Words As String
-        If wordFiles.HasKeys Then
-            If Not String.IsNullOrEmpty(XMLTry.UrlFlg) And Not String.IsNullOrEmpty(wordFiles("URL")) Then
-                Dim TeaStr As String
+        If wordItems.HasKeys Then
+            If Not String.IsNullOrEmpty(XMLTry.UrlFlg) And Not String.IsNullOrEmpty(wordItems("URL")) Then
+                Dim shortenedUrl As String
                 If XMLTry.UrlFlg = "bit.ly" Then
-                    TeaStr = ShortUrl.Make(UrlConverter.Bitly, wordFiles("URL"))
-                    If TeaStr.StartsWith("http") Then
-                        wordFiles("URL") = TeaStr
+                    shortenedUrl = ShortUrl.Make(UrlConverter.Bitly, wordItems("URL"))
+                    If shortenedUrl.StartsWith("http") Then
+                        wordItems("URL") = shortenedUrl
                     End If
 
                 ElseIf XMLTry.UrlFlg = "j.mp" Then
-                    TeaStr = ShortUrl.Make(UrlConverter.Jmp, wordFiles("URL"))
-                    If TeaStr.StartsWith("http") Then
-                        wordFiles("URL") = TeaStr
+                    shortenedUrl = ShortUrl.Make(UrlConverter.Jmp, wordItems("URL"))
+                    If shortenedUrl.StartsWith("http") Then
+                        wordItems("URL") = shortenedUrl
                     End If
                 ElseIf XMLTry.UrlFlg = "is.gd" Then
-                    TeaStr = ShortUrl.Make(UrlConverter.Isgd, wordFiles("URL"))
-                    If TeaStr.StartsWith("http") Then
-                        wordFiles("URL") = TeaStr
+                    shortenedUrl = ShortUrl.Make(UrlConverter.Isgd, wordItems("URL"))
+                    If shortenedUrl.StartsWith("http") Then
+                        wordItems("URL") = shortenedUrl
                     End If
                 End If
 
             End If
             If Not String.IsNullOrEmpty(XMLTry.Temp) Then
-                Words = CreateWord.CreateTweet(XMLTry.Temp, wordFiles)
+                Words = CreateWord.CreateTweet(XMLTry.Temp, wordItems)
             Else
-                Words = CreateWord.CreateTweet(XMLTry.Temp, wordFiles)
+                Words = CreateWord.CreateTweet(XMLTry.Temp, wordItems)
             End If
 
         Else
@@ -853,8 +853,8 @@ Public Class FrmMain
         Dim XMLTry As XMLData_str = XMLData.XMLReadGUID_Spe(GUID)
         If Not XMLTry Is Nothing Then
             If String.IsNullOrEmpty(XMLTry.AccessToken) = False And String.IsNullOrEmpty(XMLTry.AccessTokenSecret) = False Then
-                Dim flx As MsgBoxResult = MsgBox("認証設定が済んでいますが、新しく認証設定を行いますか？", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "＠dream")
-                If flx = MsgBoxResult.Yes Then
+                Dim answer As MsgBoxResult = MsgBox("認証設定が済んでいますが、新しく認証設定を行いますか？", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "＠dream")
+                If answer = MsgBoxResult.Yes Then
                     TryAuthChange()
                 End If
             Else
@@ -1044,17 +1044,17 @@ Public Class FrmMain
     ''' </summary>
     Private Sub TSBtnManual_Click(sender As Object, e As EventArgs)
 
-        Dim tweet_list_exp As New ProcessStartInfo()
-        Dim ps_tweet_list_exp As New Process()
+        Dim manualStartInfo As New ProcessStartInfo()
+        Dim manualProcess As New Process()
         Dim parsedTweetlist As New ArrayList()
         Dim manuFileName As String = XMLData.GetDirPath & "\B_help\MSTwitterManual.pdf"
         Try
-            tweet_list_exp.FileName = manuFileName
-            tweet_list_exp.CreateNoWindow = False
-            tweet_list_exp.WindowStyle = ProcessWindowStyle.Normal
-            ps_tweet_list_exp.StartInfo = tweet_list_exp
-            If ps_tweet_list_exp.Start() Then
-                ps_tweet_list_exp.WaitForExit()
+            manualStartInfo.FileName = manuFileName
+            manualStartInfo.CreateNoWindow = False
+            manualStartInfo.WindowStyle = ProcessWindowStyle.Normal
+            manualProcess.StartInfo = manualStartInfo
+            If manualProcess.Start() Then
+                manualProcess.WaitForExit()
             Else
                 MsgBox("起動に失敗しました。", MsgBoxStyle.Exclamation, "＠dream")
             End If
