@@ -31,31 +31,31 @@ Public Class frmLoginSetting
     ''' </summary>
     Private Sub TextBox1_TextChanged(sender As Object, e As EventArgs) Handles TextBox1.TextChanged
 
-        Dim Str As String = String.Empty
-        Dim Str1 As String = String.Empty
-        Dim Str2 As Boolean = False
-        Dim Bc As Integer = TextBox1.SelectionStart
+        Dim Character As String = String.Empty
+        Dim Digits As String = String.Empty
+        Dim NonDigitFound As Boolean = False
+        Dim Caret As Integer = TextBox1.SelectionStart
 
         For a = 1 To TextBox1.Text.Length
-            Str = Mid(TextBox1.Text, a, 1)
+            Character = Mid(TextBox1.Text, a, 1)
             '比較
-            Select Case Str
+            Select Case Character
                 Case "0", "1", "2", "3", "4", "5", "6", "7", "8", "9"
-                    Str1 = Str1 + Str
+                    Digits = Digits + Character
                 Case Else
-                    Str2 = True '数字以外が含まれている
+                    NonDigitFound = True '数字以外が含まれている
             End Select
         Next
 
-        If Str2 = True Then
-            TextBox1.Text = Str1
+        If NonDigitFound = True Then
+            TextBox1.Text = Digits
             MsgBox("数字のみを入力してください", MsgBoxStyle.Exclamation, "＠dream")
             TextBox1.Focus()
             ' Steps the caret back one position for the character just removed.
-            TextBox1.Select(Bc - 1, 0)
+            TextBox1.Select(Caret - 1, 0)
         Else
             TextBox1.Focus()
-            TextBox1.Select(Bc, 0)
+            TextBox1.Select(Caret, 0)
         End If
 
     End Sub
@@ -70,15 +70,15 @@ Public Class frmLoginSetting
     ''' </summary>
     Private Sub TextBox1_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles TextBox1.Validating
 
-        Dim Str As String = String.Empty
-        Dim Str1 As String = String.Empty
+        Dim Character As String = String.Empty
+        Dim Digits As String = String.Empty
 
         For a = 1 To TextBox1.Text.Length
-            Str = Mid(TextBox1.Text, a, 1)
+            Character = Mid(TextBox1.Text, a, 1)
             '比較
-            Select Case Str
+            Select Case Character
                 Case "0", "1", "2", "3", "4", "5", "6", "7", "8", "9"
-                    Str1 = Str1 + Str
+                    Digits = Digits + Character
                 Case Else
                     MsgBox("数字のみを入力してください", MsgBoxStyle.Exclamation, "＠dream")
                     e.Cancel = True

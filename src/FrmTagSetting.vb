@@ -12,8 +12,7 @@ Public Class frmTagSetting
         TextTag1.ImeMode = Windows.Forms.ImeMode.Off
         TextTag2.ImeMode = Windows.Forms.ImeMode.Off
 
-        Dim TmpData As New XMLData_str
-        TmpData = DirectCast(XMLData.XMLReadGUID_Spe(FrmMain.GetValue_guid), XMLData_str)
+        Dim TmpData As XMLData_str = XMLData.XMLReadGUID_Spe(FrmMain.GetValue_guid)
         If Not TmpData Is Nothing Then
             TextTag1.Text = TmpData.Tag1
             TextTag2.Text = TmpData.Tag2
@@ -34,8 +33,7 @@ Public Class frmTagSetting
             MsgBox("タグ1を設定せずにタグ2を設定できません", MsgBoxStyle.Exclamation, "＠dream")
             Exit Sub
         ElseIf String.IsNullOrEmpty(TextTag1.Text) And String.IsNullOrEmpty(TextTag2.Text) Then
-            Dim TmpData As XMLData_str
-            TmpData = DirectCast(XMLData.XMLReadGUID_Spe(FrmMain.GetValue_guid), XMLData_str)
+            Dim TmpData As XMLData_str = XMLData.XMLReadGUID_Spe(FrmMain.GetValue_guid)
             TmpData.Tag1 = TextTag1.Text
             TmpData.Tag2 = TextTag2.Text
             If XMLData.XMLDataCreate(TmpData.GUID, TmpData) Then
@@ -49,8 +47,7 @@ Public Class frmTagSetting
                 MsgBox("タグ1とタグ2が同じです。別々のタグを設定するかタグ1のみを設定してください", MsgBoxStyle.Exclamation, "＠dream")
                 Exit Sub
             End If
-            Dim TmpData As XMLData_str
-            TmpData = DirectCast(XMLData.XMLReadGUID_Spe(FrmMain.GetValue_guid), XMLData_str)
+            Dim TmpData As XMLData_str = XMLData.XMLReadGUID_Spe(FrmMain.GetValue_guid)
             TmpData.Tag1 = TextTag1.Text
             TmpData.Tag2 = TextTag2.Text
             If XMLData.XMLDataCreate(TmpData.GUID, TmpData) Then
@@ -64,14 +61,14 @@ Public Class frmTagSetting
 
     Private Sub TextTag1_TextChanged(sender As Object, e As EventArgs) Handles TextTag1.TextChanged
 
-        ' Deletes every full-width and half-width character listed in Moze, so "#abc!" becomes
-        ' "abc".
-        Const Moze As String = "／￥＊＜＞＄、：，？「」［］！＃（）＿｛｝＝～｜％’＾－ー＠；。．‘＋・＆/\*<>$,:?[]!#()_{}=~|%&'^-@;.`+""" '/禁止
+        ' Deletes every full-width and half-width character listed in KinsokuMozi, so "#abc!"
+        ' becomes "abc".
+        Const KinsokuMozi As String = "／￥＊＜＞＄、：，？「」［］！＃（）＿｛｝＝～｜％’＾－ー＠；。．‘＋・＆/\*<>$,:?[]!#()_{}=~|%&'^-@;.`+""" '/禁止
         Dim Mozi As String = TextTag1.Text
-        Dim Bc As Integer = TextTag1.SelectionStart
+        Dim Caret As Integer = TextTag1.SelectionStart
 
-        For i As Integer = 1 To Len(Moze)
-            Mozi = Replace(Mozi, Mid(Moze, i, 1), "")
+        For i As Integer = 1 To Len(KinsokuMozi)
+            Mozi = Replace(Mozi, Mid(KinsokuMozi, i, 1), "")
         Next
 
         ' Rewrites only when something was removed, so the nested TextChanged raised by the
@@ -79,7 +76,7 @@ Public Class frmTagSetting
         If TextTag1.Text <> Mozi Then '禁則文字が上書きされた場合
             TextTag1.Text = Mozi
             TextTag1.Focus()
-            TextTag1.Select(Bc - 1, 0)
+            TextTag1.Select(Caret - 1, 0)
         End If
 
     End Sub
@@ -89,18 +86,18 @@ Public Class frmTagSetting
     ''' </summary>
     Private Sub TextTag2_TextChanged(sender As Object, e As EventArgs) Handles TextTag2.TextChanged
 
-        Const Moze As String = "／￥＊＜＞＄、：，？「」［］！＃（）＿｛｝＝～｜％’＾－ー＠；。．‘＋・＆/\*<>$,:?[]!#()_{}=~|%&'^-@;.`+""" '/禁止
+        Const KinsokuMozi As String = "／￥＊＜＞＄、：，？「」［］！＃（）＿｛｝＝～｜％’＾－ー＠；。．‘＋・＆/\*<>$,:?[]!#()_{}=~|%&'^-@;.`+""" '/禁止
         Dim Mozi As String = TextTag2.Text
-        Dim Bc As Integer = TextTag2.SelectionStart
+        Dim Caret As Integer = TextTag2.SelectionStart
 
-        For i As Integer = 1 To Len(Moze)
-            Mozi = Replace(Mozi, Mid(Moze, i, 1), "")
+        For i As Integer = 1 To Len(KinsokuMozi)
+            Mozi = Replace(Mozi, Mid(KinsokuMozi, i, 1), "")
         Next
 
         If TextTag2.Text <> Mozi Then '禁則文字が上書きされた場合
             TextTag2.Text = Mozi
             TextTag2.Focus()
-            TextTag2.Select(Bc - 1, 0)
+            TextTag2.Select(Caret - 1, 0)
         End If
 
     End Sub
