@@ -57,7 +57,7 @@ Public Class CreateWord
         EachItems.Clear()
     End Sub
     Public Shared Function CreateTweet(ByVal Template As String, ByVal Items As Specialized.NameValueCollection) As String 'ツイート文章を作成する
-        Dim RtnWord As String = Template, xd As New XMLData_str
+        Dim RtnWord As String = Template
         If String.IsNullOrEmpty(RtnWord) Then RtnWord = DefTemp 'デフォルトテンプレート
         ' Placeholders with no matching name are left in the text.
         For i = 0 To (Items.Count - 1)  'レコードの数分置換していく

@@ -53,8 +53,6 @@ Public Class FrmMain
 
             HttpConnection.InitializeConnection(20, HttpConnection.ProxyType.IE, "", 0, 0, "")
 
-            Dim firstSouce As String = System.Diagnostics.Process.GetCurrentProcess().ProcessName
-
             Me.WindowState = FormWindowState.Normal
             Me.StartPosition = FormStartPosition.Manual
 
@@ -220,10 +218,7 @@ Public Class FrmMain
     ''' the stored pair. Nothing happens when no record exists for GUID.
     ''' </summary>
     Public Sub TryAuth()
-        Dim XMLTry As XMLData_str = New XMLData_str
-
-
-        XMLTry = XMLData.XMLReadGUID_Spe(GUID)
+        Dim XMLTry As XMLData_str = XMLData.XMLReadGUID_Spe(GUID)
         If Not XMLTry Is Nothing Then
             If String.IsNullOrEmpty(XMLTry.AccessToken) Or String.IsNullOrEmpty(XMLTry.AccessTokenSecret) Then
                 Dim twiSettingsXml As TwiSettings = XMLData.XMLConsRead
@@ -727,11 +722,9 @@ Public Class FrmMain
 
         Dim XMLTry As XMLData_str = XMLData.XMLReadGUID_Spe(GUID)
 
-        Dim wordItems As System.Collections.Specialized.NameValueCollection = New System.Collections.Specialized.NameValueCollection
+        Dim wordItems As System.Collections.Specialized.NameValueCollection = CreateWord.GetEachItem
 
         Dim shortenedUrl As String = ""
-
-        wordItems = CreateWord.GetEachItem
 
         Dim checkBlank As Boolean = False
         For iCnt = 0 To wordItems.Count - 1
@@ -920,10 +913,7 @@ Public Class FrmMain
 
         If Not String.IsNullOrEmpty(settingName) Then
 
-            Dim XMLTry As XMLData_str = New XMLData_str
-
-
-            XMLTry = XMLData.XMLReadGUID_Spe(GUID)
+            Dim XMLTry As XMLData_str = XMLData.XMLReadGUID_Spe(GUID)
             If String.IsNullOrEmpty(XMLTry.AccessToken) Or String.IsNullOrEmpty(XMLTry.AccessTokenSecret) Then
                 auth_flg = True
 
@@ -1046,7 +1036,6 @@ Public Class FrmMain
 
         Dim manualStartInfo As New ProcessStartInfo()
         Dim manualProcess As New Process()
-        Dim parsedTweetlist As New ArrayList()
         Dim manuFileName As String = XMLData.GetDirPath & "\B_help\MSTwitterManual.pdf"
         Try
             manualStartInfo.FileName = manuFileName
@@ -1186,7 +1175,7 @@ Public Class FrmMain
 
             Dim currentProcess As Process = Process.GetCurrentProcess()
 
-            For Each targetProcess As Object In ps
+            For Each targetProcess As Process In ps
                 If targetProcess.Id <> currentProcess.Id Then
                     targetProcess.CloseMainWindow()
                 End If
