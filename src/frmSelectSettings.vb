@@ -36,13 +36,13 @@ Public Class frmSelectSettings
         Dim XD_ALL As String() = XMLRead_Items()
 
         If XD_ALL IsNot Nothing Then
-            For Each folder As String In XD_ALL
-                Dim XD_Spe As XMLData_str = XMLRead_Spe(folder)
+            For Each settingData As String In XD_ALL
+                Dim XD_Spe As XMLData_str = XMLRead_Spe(settingData)
                 ' A profile is listed when it is shared (RightFlg = 1) or was created by this
                 ' machine and Windows user. GetIndex and BtnNewCreate_Click repeat this filter,
                 ' and list positions only line up while all three agree.
                 If XD_Spe.RightFlg = 1 Or (XD_Spe.CompName = machineName And XD_Spe.UserName = userName) Then
-                    lstItems.Items.Add(folder)
+                    lstItems.Items.Add(settingData)
                 End If
             Next
         End If
@@ -57,11 +57,11 @@ Public Class frmSelectSettings
             Dim index As Integer = 0
             Dim i As Integer = 0
             Dim XD_ALL As String() = XMLRead_Items()
-            For Each folder As String In XD_ALL
-                Dim XD_Spe As XMLData_str = XMLRead_Spe(folder)
+            For Each settingData As String In XD_ALL
+                Dim XD_Spe As XMLData_str = XMLRead_Spe(settingData)
                 If XD_Spe.RightFlg = 1 Or (XD_Spe.CompName = machineName And XD_Spe.UserName = userName) Then
                     i += 1
-                    If setName = folder Then
+                    If setName = settingData Then
                         index = i
                     End If
                 End If
@@ -121,8 +121,8 @@ Public Class frmSelectSettings
                 ' XD_ALL was read before the new profile was created, so index counts only the
                 ' earlier visible profiles. That is the row just after them, where the new profile
                 ' is expected. A failure in SetSelected is swallowed by the empty Catch.
-                For Each folder As String In XD_ALL
-                    Dim XD_Spe As XMLData_str = XMLRead_Spe(folder)
+                For Each settingData As String In XD_ALL
+                    Dim XD_Spe As XMLData_str = XMLRead_Spe(settingData)
                     If XD_Spe.RightFlg = 1 Or (XD_Spe.CompName = machineName And XD_Spe.UserName = userName) Then
                         index += 1
                     End If
@@ -140,14 +140,14 @@ Public Class frmSelectSettings
         Try
             Dim XD_ALL As String() = XMLRead_Items()
             If XD_ALL.Length < 50 Then
-                Dim TF As Boolean = True
+                Dim nameFree As Boolean = True
                 Dim XD_Spe As XMLData_str = XMLRead_Spe(readSettingName)
-                For Each folder As String In XD_ALL
-                    If "コピー ～ " & readSettingName = folder Then
-                        TF = False
+                For Each settingData As String In XD_ALL
+                    If "コピー ～ " & readSettingName = settingData Then
+                        nameFree = False
                     End If
                 Next
-                If TF Then
+                If nameFree Then
                     ' The copy takes a new GUID and the current machine and user as owner, so it
                     ' does not replace the source and its right and URL are editable here.
                     XD_Spe.SettingName = "コピー ～ " & readSettingName
@@ -167,13 +167,13 @@ Public Class frmSelectSettings
                     ' If the plain copy name is taken, the first free name from copy (1) to copy
                     ' (50) is used. If all are taken, nothing is saved and no message appears.
                     For count As Integer = 1 To 50
-                        TF = True
-                        For Each folder As String In XD_ALL
-                            If "コピー(" & count & ") ～ " & readSettingName = folder Then
-                                TF = False
+                        nameFree = True
+                        For Each settingData As String In XD_ALL
+                            If "コピー(" & count & ") ～ " & readSettingName = settingData Then
+                                nameFree = False
                             End If
                         Next
-                        If TF Then
+                        If nameFree Then
                             XD_Spe.SettingName = "コピー(" & count & ") ～ " & readSettingName
                             XD_Spe.CompName = machineName
                             XD_Spe.UserName = userName
@@ -251,9 +251,9 @@ Public Class frmSelectSettings
             If Me.lstItems.Items.IndexOf(readSettingName) > 0 Then
                 ' Setting SelectedIndex fires LstItems_SelectedIndexChanged, which overwrites
                 ' readSettingName, so the moved name is kept in tempStr first.
-                Dim count As Integer = Me.lstItems.Items.IndexOf(readSettingName) - 1
+                Dim newIndex As Integer = Me.lstItems.Items.IndexOf(readSettingName) - 1
                 Dim tempStr As String = readSettingName
-                Me.lstItems.SelectedIndex = count
+                Me.lstItems.SelectedIndex = newIndex
                 If XMLChange_UpDown(tempStr, CStr(Me.lstItems.SelectedItem)) = True Then
                     Call Show_Again()
                     ' Show_Again rebuilt the list, so the moved profile is reselected by name.
@@ -268,9 +268,9 @@ Public Class frmSelectSettings
         ' Both bounds are checked, so a name missing from the list (IndexOf = -1) and the last row
         ' are rejected.
         If Me.lstItems.Items.IndexOf(readSettingName) < Me.lstItems.Items.Count - 1 And Me.lstItems.Items.IndexOf(readSettingName) >= 0 Then
-            Dim count As Integer = Me.lstItems.Items.IndexOf(readSettingName) + 1
+            Dim newIndex As Integer = Me.lstItems.Items.IndexOf(readSettingName) + 1
             Dim tempStr As String = readSettingName
-            Me.lstItems.SelectedIndex = count
+            Me.lstItems.SelectedIndex = newIndex
             If XMLChange_UpDown(tempStr, CStr(Me.lstItems.SelectedItem)) = True Then
                 Call Show_Again()
                 Me.lstItems.SelectedItem = tempStr
@@ -443,13 +443,13 @@ Public Class frmSelectSettings
 
     Private Sub BtnChange_Click(sender As Object, e As System.EventArgs) Handles btnChange.Click
         Dim XD_all As String() = XMLRead_Items()
-        ' sameTF is False when any stored profile, visible or not, already has the typed name.
-        Dim sameTF = True
+        ' nameFree is False when any stored profile, visible or not, already has the typed name.
+        Dim nameFree = True
 
 
         For count As Integer = 1 To XD_all.Length
             If XD_all(count - 1) = txtSettingName.Text Then
-                sameTF = False
+                nameFree = False
             End If
         Next
 
@@ -481,7 +481,7 @@ Public Class frmSelectSettings
                 cmbURL.Enabled = False
             End If
             XD_Spe = Nothing
-        ElseIf sameTF = True Then
+        ElseIf nameFree = True Then
             Dim XD_Spe As XMLData_str = XMLRead_Spe(readSettingName)
 
 
