@@ -24,7 +24,8 @@ Public Class frmTagSetting
     'ハッシュタグを設定する
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
 
-        If XMLData.XMLReadGUID_Spe(FrmMain.GetValue_guid) Is Nothing Then '設定が読めなければ保存しない
+        Dim TmpData As XMLData_str = XMLData.XMLReadGUID_Spe(FrmMain.GetValue_guid)
+        If TmpData Is Nothing Then '設定が読めなければ保存しない
             MsgBox("保存できませんでした", MsgBoxStyle.Exclamation, "＠dream")
             Exit Sub
         End If
@@ -33,7 +34,6 @@ Public Class frmTagSetting
             MsgBox("タグ1を設定せずにタグ2を設定できません", MsgBoxStyle.Exclamation, "＠dream")
             Exit Sub
         ElseIf String.IsNullOrEmpty(TextTag1.Text) And String.IsNullOrEmpty(TextTag2.Text) Then
-            Dim TmpData As XMLData_str = XMLData.XMLReadGUID_Spe(FrmMain.GetValue_guid)
             TmpData.Tag1 = TextTag1.Text
             TmpData.Tag2 = TextTag2.Text
             If XMLData.XMLDataCreate(TmpData.GUID, TmpData) Then
@@ -47,7 +47,6 @@ Public Class frmTagSetting
                 MsgBox("タグ1とタグ2が同じです。別々のタグを設定するかタグ1のみを設定してください", MsgBoxStyle.Exclamation, "＠dream")
                 Exit Sub
             End If
-            Dim TmpData As XMLData_str = XMLData.XMLReadGUID_Spe(FrmMain.GetValue_guid)
             TmpData.Tag1 = TextTag1.Text
             TmpData.Tag2 = TextTag2.Text
             If XMLData.XMLDataCreate(TmpData.GUID, TmpData) Then

@@ -76,7 +76,6 @@ Public Class frmSelectSettings
     ''' Enables the actions that need a selected profile. btnNinsho is disabled in both cases.
     ''' </summary>
     Private Sub Delbtn_Change(flg As Boolean)
-
         Me.btnClear.Enabled = flg
         Me.btnOK.Enabled = flg
         Me.btnDelete.Enabled = flg
